@@ -12,7 +12,7 @@ Public Class StandIn
     ' Starts a program of this solution under Mono, as built beside the tests (bin/<configuration>/net48).
     Public Shared Function Run(project As String, program As String, arguments As String) As Process
         Dim file = Path.Combine(AppDomain.CurrentDomain.BaseDirectory.Replace(Path.Combine("tests", "bin"), project & "bin"), program)
-        Return Process.Start(New ProcessStartInfo("mono", """" & file & """ " & arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        Return Process.Start(New ProcessStartInfo("mono", """" & file & """ " & arguments) With {.UseShellExecute = False, .RedirectStandardOutput = True})
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
